@@ -1,0 +1,9 @@
+Public Module modtemp
+    Public mybool As Boolean
+
+    ''' <summary>
+    ''' One shared copy for all screens. Nothing here synchronizes reads or writes.
+    ''' </summary>
+    Public UpdateMsg As String
+    Public StatusMsg As String
+End Module
