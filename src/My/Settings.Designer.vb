@@ -40,6 +40,16 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8731/HMS4WS.asmx")>  _
+        Public ReadOnly Property Launcher_au_edu_norritec_saltbush_HMS4WS() As String
+            Get
+                Return CType(Me("Launcher_au_edu_norritec_saltbush_HMS4WS"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
