@@ -347,9 +347,9 @@ Public Class frmLauncher
 
     Private Function IsInsideFolder(ByVal baseDir As String, ByVal target As String) As Boolean
         Dim fullBase As String = Path.GetFullPath(baseDir & "\")
-        If Not fullBase.EndsWith("\") Then fullBase = fullBase & "\"
+        If Not fullBase.EndsWith(Path.DirectorySeparatorChar) Then fullBase = fullBase & Path.DirectorySeparatorChar
         Dim fullTarget As String = Path.GetFullPath(target)
-        If Not fullTarget.EndsWith("\") Then fullTarget = fullTarget & "\"
+        If Not fullTarget.EndsWith(Path.DirectorySeparatorChar) Then fullTarget = fullTarget & Path.DirectorySeparatorChar
         Return fullTarget.StartsWith(fullBase, StringComparison.OrdinalIgnoreCase)
     End Function
 
