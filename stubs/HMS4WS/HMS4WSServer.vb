@@ -36,8 +36,8 @@ Public Module HMS4WSServer
             Dim context As HttpListenerContext
             Try
                 context = listener.GetContext()
-            Catch ex As Exception When Not listener.IsListening
-                Return
+            Catch ex As Exception
+                Return ' the listener was stopped
             End Try
 
             Dim action As String = If(context.Request.Headers("SOAPAction"), "").Trim(""""c)
