@@ -58,6 +58,7 @@ Public Class frmLauncher
             RichTextBox1.Visible = False : pbNewsWaiting.Visible = True
             Application.DoEvents()
             BackgroundWorker1.RunWorkerAsync()
+            btnUpdate.Enabled = True
         Else
             statustext.Text = "Internet Connection not Available"
             RichTextBox1.Visible = True : pbNewsWaiting.Visible = False
@@ -65,8 +66,6 @@ Public Class frmLauncher
             lblUpdate.Text = "Unable to access Update Server"
             btnUpdate.Enabled = False
         End If
-
-        btnUpdate.Enabled = True
     End Sub
 
     Private Sub ReadLicenceFiles()
