@@ -289,12 +289,13 @@ Public Class frmLauncher
     '--------------------------------------------------------------------------------
     Private Function ExtractArchive(ByVal zipFilename As String, ByVal ExtractDir As String) As Boolean
         ExtractArchive = False
+        Dim fs As FileStream = Nothing
+        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
         Try
 
             Dim x As Int32 = 1              'counter
-            Dim fs As FileStream = Nothing
 
-            Dim s As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
+            s = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
             Dim theEntry As ZipEntry = s.GetNextEntry()
             s.Close()
             s = New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
@@ -335,11 +336,12 @@ Public Class frmLauncher
             Loop
 
             ExtractArchive = True
-            If Not s Is Nothing Then s.Close()
-            If Not fs Is Nothing Then fs.Close()
         Catch ex As Exception
             MsgBox("Extraction Failed: " & ex.Message)
             Return False
+        Finally
+            If Not s Is Nothing Then s.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
 
     End Function
