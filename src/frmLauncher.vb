@@ -443,11 +443,11 @@ Public Class frmLauncher
                             useDefault = True
                         Else
                             Dim frmProxyDetails As New frmGetProxyDetails
-                            frmProxyDetails.ShowDialog()
+                            Me.Invoke(Sub() frmProxyDetails.ShowDialog())
                         End If
                     Catch ex As Exception
                         Dim frmProxyDetails As New frmGetProxyDetails
-                        frmProxyDetails.ShowDialog()
+                        Me.Invoke(Sub() frmProxyDetails.ShowDialog())
                     End Try
                 End If
 
