@@ -463,7 +463,7 @@ Public Class frmLauncher
                 b = wb.ReturnLatestNews
             End If
 
-            If Not IsNothing(b) And b.Length > 0 Then
+            If Not IsNothing(b) AndAlso b.Length > 0 Then
                 My.Computer.FileSystem.WriteAllBytes(Fname, b, False)
             End If
             System.Threading.Thread.Sleep(500)
