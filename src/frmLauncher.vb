@@ -486,7 +486,7 @@ Public Class frmLauncher
             End Try
             Dim FN As String = ""
             FN = wb.ReturnLatestPatchLink(patchName)
-            mybool = False
+            DownloadSucceeded = False
             Dim myt As New frmProgress
             myt.FN = FN
             myt.LFN = My.Application.Info.DirectoryPath & "\Patches\" & patchName
@@ -494,7 +494,7 @@ Public Class frmLauncher
             WriteSettingsFile(True, False)
             modSettings._ModSettingLocation = ModSettingLocation
             ContinueStartup = "No"
-            If mybool Then
+            If DownloadSucceeded Then
                 MsgBox("After you click OK to this message the self-extractor to install the patch will be displayed. Click Un-Zip to install the patched files and then click Close to close the patch. Then start HerdMASTER, your patch will be applied and you can now update to the latest version. Note, HerdMASTER must be closed to run the patch, if there are errors running the patch, ensure HerdMASTER is closed.", MsgBoxStyle.OkOnly, "Instructions")
                 Dim spath As String = My.Application.Info.DirectoryPath & "\Patches\" & patchName
                 Dim exename As String = patchName.Replace(".zip", ".exe")

@@ -14,9 +14,9 @@ Public Class frmProgress
         ProgressBar1.Value = e.ProgressPercentage
     End Sub
 
-    ''' <summary>mybool tells the caller whether the file is complete.</summary>
+    ''' <summary>DownloadSucceeded tells the caller whether the file is complete.</summary>
     Private Sub client_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
-        mybool = e.Error Is Nothing AndAlso Not e.Cancelled
+        DownloadSucceeded = e.Error Is Nothing AndAlso Not e.Cancelled
         Me.Close()
     End Sub
 End Class

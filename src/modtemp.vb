@@ -1,5 +1,5 @@
 Public Module modtemp
-    Public mybool As Boolean
+    Public DownloadSucceeded As Boolean
 
     ''' <summary>
     ''' One shared copy for all screens. Nothing here synchronizes reads or writes.
