@@ -487,10 +487,10 @@ Public Class frmLauncher
             Dim FN As String = ""
             FN = wb.ReturnLatestPatchLink(patchName)
             DownloadSucceeded = False
-            Dim myt As New frmProgress
-            myt.FN = FN
-            myt.LFN = My.Application.Info.DirectoryPath & "\Patches\" & patchName
-            myt.ShowDialog()
+            Dim progress As New frmProgress
+            progress.FN = FN
+            progress.LFN = My.Application.Info.DirectoryPath & "\Patches\" & patchName
+            progress.ShowDialog()
             WriteSettingsFile(True, False)
             modSettings._ModSettingLocation = ModSettingLocation
             ContinueStartup = "No"
