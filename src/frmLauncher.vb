@@ -484,8 +484,7 @@ Public Class frmLauncher
                 My.Computer.FileSystem.CreateDirectory(My.Application.Info.DirectoryPath & "\Patches\")
             Catch ex As Exception
             End Try
-            Dim FN As String = ""
-            FN = wb.ReturnLatestPatchLink(patchName)
+            Dim FN As String = wb.ReturnLatestPatchLink(patchName)
             DownloadSucceeded = False
             Dim progress As New frmProgress
             progress.FN = FN
@@ -499,9 +498,8 @@ Public Class frmLauncher
                 Dim spath As String = My.Application.Info.DirectoryPath & "\Patches\" & patchName
                 Dim exename As String = patchName.Replace(".zip", ".exe")
                 My.Computer.FileSystem.CopyFile(spath, My.Application.Info.DirectoryPath & "\Patches\" & exename)
-                Dim Proc As System.Diagnostics.Process
                 Dim arg As String = My.Application.Info.DirectoryPath & "\Patches\" & exename
-                Proc = System.Diagnostics.Process.Start(arg, "")
+                System.Diagnostics.Process.Start(arg, "")
                 Me.Close()
                 Return True
             Else
