@@ -290,18 +290,12 @@ Public Class frmLauncher
     Private Function ExtractArchive(ByVal zipFilename As String, ByVal ExtractDir As String) As Boolean
         ExtractArchive = False
         Dim fs As FileStream = Nothing
-        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
+        Dim s As ZipInputStream = Nothing
         Try
 
-            Dim x As Int32 = 1              'counter
-
-            s = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
-            Dim theEntry As ZipEntry = s.GetNextEntry()
-            s.Close()
             s = New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
-            theEntry = s.GetNextEntry()
-            Dim dirName As String = ExtractDir
-            Directory.CreateDirectory(dirName)
+            Dim theEntry As ZipEntry = s.GetNextEntry()
+            Directory.CreateDirectory(ExtractDir)
 
             'loop through all entries in zip file
             Do While Not (theEntry Is Nothing)
