@@ -413,7 +413,6 @@ Public Class frmLauncher
             b = Nothing
 
             ' Added support for proxy
-            Dim odef As System.Net.IWebProxy = wb.Proxy
             Dim tu As New Uri("http://www.microsoft.com")
 
             Try
@@ -448,8 +447,7 @@ Public Class frmLauncher
                 If Not useDefault Then
 
                     p.Credentials = New Net.NetworkCredential(ProxyUserName, ProxyPassword)
-                    Dim t1 As New Uri(ProxyServer)
-                    p.Address = t1
+                    p.Address = New Uri(ProxyServer)
                     wb.Proxy = p
                     b = wb.ReturnLatestNews
                 End If
