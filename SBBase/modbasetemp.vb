@@ -14,7 +14,7 @@ Public Module modbasetemp
     Public LicenceCRN As String
 
     ''' <summary>The English language file that ships beside the program.</summary>
-    Public LanaguageFileName As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "English.xml")
+    Public LanguageFileName As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "English.xml")
     ''' <summary>Ends with a separator, so a file name can be appended.</summary>
     Public TempFilesLocation As String = Path.GetTempPath()
 End Module

@@ -202,7 +202,7 @@ Public Class frmLauncher
 
         Dim cl As clsLangXML
         Dim verLS As frmPromptForLicenceInfo.FormLangStrings
-        cl = New clsLangXML(LanaguageFileName)
+        cl = New clsLangXML(LanguageFileName)
 
         '' Code to load XML values into verLS structure for passing to vversion form
         verLS = Nothing
