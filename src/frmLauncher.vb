@@ -9,7 +9,6 @@ Imports System.IO.Compression
 Imports SBBase.modConstants
 Imports SB_Crypt
 Imports SB_Crypt.Crypto
-Imports SBBase.clsStandardFunctions
 Imports ICSharpCode.SharpZipLib.Zip
 Imports ICSharpCode.SharpZipLib.Core
 
